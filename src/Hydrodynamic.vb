@@ -159,6 +159,94 @@ Partial Public Class Hydrodynamic
         InitializeComponent()
     End Sub
 
+    Public Sub New(ByVal DataFile As String)
+        Me.New()
+        Me.DataFile = DataFile
+    End Sub
+
+    Private ReadOnly BarotropicCodes() As Integer = {NoRadiation_, FlatherWindWave_, FlatherLocalSolution_, BlumbergKantha_}
+    Private ReadOnly LocalSolutionCodes() As Integer = {NoLocalSolution_, Submodel_, AssimilationField_, Gauge_, AssimilaPlusSubModel_}
+
+    'The data file holds one "KEYWORD : value" line per input control, keyed by its Name without prefix.
+    Private Sub AddInputs(ByVal parent As Control, ByVal inputs As Dictionary(Of String, Control))
+        For Each c As Control In parent.Controls
+            If TypeOf c Is CheckBox OrElse TypeOf c Is TextBox OrElse TypeOf c Is ComboBox OrElse TypeOf c Is DateTimePicker Then
+                inputs(Regex.Replace(c.Name, "^(chk|txt|Combo)", "").ToUpper()) = c
+            Else
+                AddInputs(c, inputs)
+            End If
+        Next
+    End Sub
+
+    Private Function Inputs() As Dictionary(Of String, Control)
+        Inputs = New Dictionary(Of String, Control)
+        AddInputs(Me, Inputs)
+        AddInputs(OutputOptions, Inputs)
+    End Function
+
+    Private Function GetValue(ByVal c As Object) As String
+        If TypeOf c Is CheckBox Then Return If(c.Checked, "1", "0")
+        If c Is ComboBarotropicRadiation Then Return BarotropicCodes(c.SelectedIndex)
+        If c Is ComboLocalSolution Then Return LocalSolutionCodes(c.SelectedIndex)
+        If TypeOf c Is ComboBox Then Return c.SelectedIndex
+        If TypeOf c Is DateTimePicker Then Return CDate(c.Value).ToString("yyyy M d H m s")
+        Return c.Text
+    End Function
+
+    Private Sub SetValue(ByVal c As Object, ByVal value As String)
+        If TypeOf c Is CheckBox Then
+            c.Checked = (value = "1")
+        ElseIf c Is ComboBarotropicRadiation Then
+            c.SelectedIndex = Array.IndexOf(BarotropicCodes, CInt(value))
+        ElseIf c Is ComboLocalSolution Then
+            c.SelectedIndex = Array.IndexOf(LocalSolutionCodes, CInt(value))
+        ElseIf TypeOf c Is ComboBox Then
+            c.SelectedIndex = CInt(value)
+        ElseIf TypeOf c Is DateTimePicker Then
+            c.Value = Date.ParseExact(value, "yyyy M d H m s", Nothing)
+        Else
+            c.Text = value
+        End If
+    End Sub
+
+    Private Sub Hydrodynamic_Load() Handles Me.Load
+        If Not File.Exists(DataFile) Then Return
+        Dim controls As Dictionary(Of String, Control) = Inputs()
+        Dim c As Control = Nothing
+        For Each line As String In File.ReadAllLines(DataFile)
+            Dim colon As Integer = line.IndexOf(":")
+            If colon > 0 AndAlso controls.TryGetValue(line.Remove(colon).Trim(), c) Then SetValue(c, line.Substring(colon + 1).Trim())
+        Next
+    End Sub
+
+    Private Sub ButtonOK_Click() Handles ButtonOK.Click
+        File.WriteAllLines(DataFile, Inputs().Select(Function(p) p.Key & " : " & GetValue(p.Value)))
+    End Sub
+
+    Private Sub ButtonOutputOptions_Click() Handles ButtonOutputOptions.Click
+        OutputOptions.ShowDialog()
+    End Sub
+
+    Private Sub Browse(ByVal dialog As OpenFileDialog, ByVal box As TextBox)
+        If dialog.ShowDialog() = DialogResult.OK Then box.Text = dialog.FileName
+    End Sub
+
+    Private Sub btnBrowseTLAG_Click() Handles btnBrowseTLAG.Click
+        Browse(OpenFileTLAG, txtTLAGFile)
+    End Sub
+
+    Private Sub btnBrowseDeadZone_Click() Handles btnBrowseDeadZone.Click
+        Browse(OpenFileDeadZone, txtDeadZoneFile)
+    End Sub
+
+    Private Sub btnBrowseBoxFlux_Click() Handles btnBrowseBoxFlux.Click
+        Browse(OpenFileDialog2, txtBoxFluxFile)
+    End Sub
+
+    Private Sub btnBrowseStatistic_Click() Handles btnBrowseStatistic.Click
+        Browse(OpenFileDialog1, txtStatisticFile)
+    End Sub
+
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
